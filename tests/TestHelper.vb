@@ -4,7 +4,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Raises a control's own event the way a user would, so frmMain's Handles wiring runs, and closes
-''' the message boxes (caption clsMain.ProgTitle) that a handler opens.
+''' the message boxes (caption clsMain.ProgTitle) that a handler opens: under Mono each is an open Form.
 ''' </summary>
 Module TestHelper
 
