@@ -13,8 +13,9 @@ Public Class clsDataGridView
     'カラム幅復元(保存のないカラムは設計時の幅のまま)
     '------------------------------------------------
     Public Sub ReadColWidths()
-        If Not File.Exists(ColWidthsFile()) Then Exit Sub
-        For Each line As String In File.ReadAllLines(ColWidthsFile())
+        Dim fn As String = ColWidthsFile()
+        If Not File.Exists(fn) Then Exit Sub
+        For Each line As String In File.ReadAllLines(fn)
             Dim kv As String() = line.Split("="c)
             If Me.Columns.Contains(kv(0)) Then
                 Me.Columns(kv(0)).Width = CInt(kv(1))

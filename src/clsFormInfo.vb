@@ -13,8 +13,9 @@ Public Class clsFormInfo
     '--------------------------------------------------------
     Public Sub ReadFromSize(ByVal frmName As String, ByRef X As Integer, ByRef Y As Integer, _
                             ByRef Width As Integer, ByRef Height As Integer, ByRef frmWindowState As FormWindowState)
-        If File.Exists(InfoFile(frmName)) Then
-            Dim v As String() = File.ReadAllText(InfoFile(frmName)).Split(","c)
+        Dim fn As String = InfoFile(frmName)
+        If File.Exists(fn) Then
+            Dim v As String() = File.ReadAllText(fn).Split(","c)
             X = CInt(v(0)) : Y = CInt(v(1))
             Width = CInt(v(2)) : Height = CInt(v(3))
             frmWindowState = CType(CInt(v(4)), FormWindowState)
