@@ -116,40 +116,41 @@ Public Class frmCapture
 
                 If sender Is Nothing Then
 
-                    Dim bmp As Bitmap
-                    bmp = New Bitmap(WebBrowser1.Width, WebBrowser1.Height)
-                    Dim g As Graphics = Graphics.FromImage(bmp)
-                    Dim hdc As IntPtr = g.GetHdc()
-                    ' OleDraw paints the control's content into the bitmap, which works while the
-                    ' browser is hidden.
-                    Dim unk As IntPtr = Marshal.GetIUnknownForObject(WebBrowser1.ActiveXInstance)
-                    Dim r As New Rectangle(0, 0, bmp.Width, bmp.Height)
-                    OleDraw(unk, DVASPECT_CONTENT, hdc, r)
-                    ' Balances the reference added by GetIUnknownForObject.
-                    Marshal.Release(unk)
-                    g.Dispose()
+                    Using bmp As Bitmap = New Bitmap(WebBrowser1.Width, WebBrowser1.Height)
+                        Dim g As Graphics = Graphics.FromImage(bmp)
+                        Dim hdc As IntPtr = g.GetHdc()
+                        ' OleDraw paints the control's content into the bitmap, which works while
+                        ' the browser is hidden.
+                        Dim unk As IntPtr = Marshal.GetIUnknownForObject(WebBrowser1.ActiveXInstance)
+                        Dim r As New Rectangle(0, 0, bmp.Width, bmp.Height)
+                        OleDraw(unk, DVASPECT_CONTENT, hdc, r)
+                        ' Balances the reference added by GetIUnknownForObject.
+                        Marshal.Release(unk)
+                        g.Dispose()
 
 
-                    Dim pathS As String = _svp
-                    ' Repeats until stable, e.g. C:\\out\" becomes C:\out.
-                    Do
-                        pathS = _svp
-                        pathS = pathS.TrimEnd("\"c, """"c)
-                        pathS = pathS.Replace("\\", "\")
-                        If pathS = _svp Then Exit Do
-                        _svp = pathS
-                    Loop
-                    If Not IO.Directory.Exists(_svp) Then IO.Directory.CreateDirectory(_svp)
+                        Dim pathS As String = _svp
+                        ' Repeats until stable, e.g. C:\\out\" becomes C:\out. A share's leading \\
+                        ' stays.
+                        Do
+                            pathS = _svp
+                            pathS = pathS.TrimEnd("\"c, """"c)
+                            pathS = Mid(pathS, 1, 1) & Mid(pathS, 2).Replace("\\", "\")
+                            If pathS = _svp Then Exit Do
+                            _svp = pathS
+                        Loop
+                        If Not IO.Directory.Exists(_svp) Then IO.Directory.CreateDirectory(_svp)
 
-                    Dim fn As String = ""
-                    If _svn > 0 Then
-                        ' For svn 7, gives 007_yyyyMMddHHmmss.jpg; zero or negative drops the
-                        ' prefix.
-                        fn = _svp & "\" & _svn.ToString("000") & "_" & _dtm.ToString("yyyyMMddHHmmss") & ".jpg"
-                    Else
-                        fn = _svp & "\" & _dtm.ToString("yyyyMMddHHmmss") & ".jpg"
-                    End If
-                    bmp.Save(fn, System.Drawing.Imaging.ImageFormat.Jpeg)
+                        Dim fn As String = ""
+                        If _svn > 0 Then
+                            ' For svn 7, gives 007_yyyyMMddHHmmss.jpg; zero or negative drops the
+                            ' prefix.
+                            fn = _svp & "\" & _svn.ToString("000") & "_" & _dtm.ToString("yyyyMMddHHmmss") & ".jpg"
+                        Else
+                            fn = _svp & "\" & _dtm.ToString("yyyyMMddHHmmss") & ".jpg"
+                        End If
+                        bmp.Save(fn, System.Drawing.Imaging.ImageFormat.Jpeg)
+                    End Using
 
                 End If
 

@@ -244,9 +244,9 @@ Public Class frmMain
         Dim fnc_nm As String = st.GetFrame(0).GetMethod.Name
 
         Try
-            ' The tick turns the timer off during a run, so a click made while a run is in
-            ' progress takes this start branch.
-            If tmrWebCapture.Enabled = False Then
+            ' The tick turns the timer off during a run, so Auto_Start tells a click made while a
+            ' continuous run is in progress to take the stop branch.
+            If tmrWebCapture.Enabled = False And Not Auto_Start Then
                 btnCaptureTimer.BackColor = Color.LightSkyBlue
                 btnCaptureTimer.Text = "連続WEBキャプチャ保存(停止)"
                 BefTicks = Now().Ticks 'キャプチャ時刻=現在時刻
@@ -269,7 +269,7 @@ Public Class frmMain
     '------------------
     Dim BefTicks As Long
     ''' <summary>
-    ''' Auto_Start is set only by btnCaptureTimer_Click, and the Finally block of the tick reads it.
+    ''' Auto_Start is set only by btnCaptureTimer_Click, which reads it too, as does the Finally block of the tick.
     ''' </summary>
     Dim Auto_Start As Boolean = False
     Private Sub tmrWebCapture_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrWebCapture.Tick

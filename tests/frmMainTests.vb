@@ -122,6 +122,16 @@ Public Class frmMainTests
             Assert.Equal("連続WEBキャプチャ保存(開始)", btn.Text)
             Assert.False(tmr.Enabled)
             Assert.Equal("", sts.Items("stsLabel1").Text)
+
+            ' A stop click that arrives while a run pumps messages, with the timer off for the run.
+            Find(Of TextBox)(frm, "txtWebCapture_Folder").Text = Path.Combine(clsMain.AppPath, "once")
+            Raise(btn, "OnClick", EventArgs.Empty)
+            Raise(Find(Of Button)(frm, "btnCaptureSave"), "OnClick", EventArgs.Empty)
+            Assert.NotEqual(IntPtr.Zero, btn.Handle) ' the window that BeginInvoke posts to
+            btn.BeginInvoke(Sub() Raise(btn, "OnClick", EventArgs.Empty))
+            Raise(tmr, "OnTick", EventArgs.Empty)
+            Assert.Equal("連続WEBキャプチャ保存(開始)", btn.Text)
+            Assert.False(tmr.Enabled)
         End Using
     End Sub
 
