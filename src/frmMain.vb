@@ -269,7 +269,8 @@ Public Class frmMain
     '------------------
     Dim BefTicks As Long
     ''' <summary>
-    ''' Auto_Start is set only by btnCaptureTimer_Click, which reads it too, as does the Finally block of the tick.
+    ''' Auto_Start is set only by btnCaptureTimer_Click, which reads it too, as does the Finally
+    ''' block of the tick.
     ''' </summary>
     Dim Auto_Start As Boolean = False
     Private Sub tmrWebCapture_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrWebCapture.Tick
