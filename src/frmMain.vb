@@ -342,7 +342,7 @@ Public Class frmMain
 
     'WEBキャプチャ間隔
     '-----------------
-    Private Sub txtUpdCheck_Interval_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtWebCapture_Interval.Validating
+    Private Sub txtWebCapture_Interval_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtWebCapture_Interval.Validating
         Dim st As StackTrace = New StackTrace(False)
         Dim cls_nm As String = st.GetFrame(0).GetMethod.ReflectedType.FullName
         Dim fnc_nm As String = st.GetFrame(0).GetMethod.Name
@@ -366,7 +366,7 @@ Public Class frmMain
             SystemError(cls_nm & "." & fnc_nm, ex)
         End Try
     End Sub
-    Private Sub txtUpdCheck_Interval_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtWebCapture_Interval.Validated
+    Private Sub txtWebCapture_Interval_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtWebCapture_Interval.Validated
         Dim st As StackTrace = New StackTrace(False)
         Dim cls_nm As String = st.GetFrame(0).GetMethod.ReflectedType.FullName
         Dim fnc_nm As String = st.GetFrame(0).GetMethod.Name
