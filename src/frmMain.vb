@@ -281,7 +281,7 @@ Public Class frmMain
         Try
             '処理待ち秒数算出
             '----------------
-            Dim s As Double = Val(clsEnv.Fields.WebCapture_Interval) - ((Now.Ticks - BefTicks) / (10 * 1000 * 1000))
+            Dim s As Double = Val(clsEnv.Fields.WebCapture_Interval) - ((Now.Ticks - BefTicks) / TimeSpan.TicksPerSecond)
             ' Any positive remainder keeps waiting, and the capture runs only once s reaches zero
             ' or below.
             If s > 0 Then '1秒以上の秒数が残っていればループに戻る
