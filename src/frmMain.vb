@@ -19,7 +19,7 @@ Public Class frmMain
             '環境初期化
             '----------
             Directory.SetCurrentDirectory(clsMain.AppPath)
-            Dim dat_dir As Object = clsMain.AppPath & "Dat"
+            Dim dat_dir As String = clsMain.AppPath & "Dat"
             If Not Directory.Exists(dat_dir) Then
                 Directory.CreateDirectory(dat_dir)
             End If
