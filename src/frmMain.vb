@@ -479,8 +479,7 @@ Public Class frmMain
         Try
             System.Windows.Forms.Application.DoEvents()
             Dim ps As System.Diagnostics.ProcessStartInfo = New System.Diagnostics.ProcessStartInfo("http://www.homepage.example/software/")
-            Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(ps)
-            p = Nothing
+            System.Diagnostics.Process.Start(ps)
         Catch ex As Exception
         End Try
     End Sub
